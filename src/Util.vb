@@ -32,8 +32,8 @@ Public Class Util
     End Function
 
     Public Shared Function PathCombine(ByRef foldername As String, ByRef filename As String) As String
-        ' Adds a backslash only when it is missing: "C:\" and "a" give "C:\a".
-        If foldername.EndsWith("\") Then Return foldername & filename
-        Return foldername & "\" & filename
+        ' Adds the platform's separator only when it is missing: "C:\" and "a" give "C:\a".
+        If foldername.EndsWith(IO.Path.DirectorySeparatorChar) Then Return foldername & filename
+        Return foldername & IO.Path.DirectorySeparatorChar & filename
     End Function
 End Class
