@@ -44,6 +44,8 @@ Public Class Thumbnails
         ' The watcher starts before the batch file is written, so creating that file raises an
         ' event, which the handler ignores by name.
         watcher = New FileSystemWatcher(TempFolder.FullName)
+        ' Events are raised on the list's thread one at a time, since the handler changes the list.
+        watcher.SynchronizingObject = List
         watcher.EnableRaisingEvents = True
 
         Dim batchfile As String = MakeBatchFile()
