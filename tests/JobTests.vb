@@ -121,7 +121,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub DownloadAnsweredNoToAllKeepsEveryExistingFile()
+    Public Sub DownloadAnsweredNoToAllKeepsAndYesToAllReplacesEveryExistingFile()
         Dim dest As String = NewFolder()
         File.WriteAllText(Path.Combine(dest, "IMG_0001.JPG"), "old")
         File.WriteAllText(Path.Combine(dest, "IMG_0002.JPG"), "old")
@@ -132,6 +132,12 @@ Public Class JobTests
         End Using
         Assert.Equal("old", File.ReadAllText(Path.Combine(dest, "IMG_0001.JPG")))
         Assert.Equal("old", File.ReadAllText(Path.Combine(dest, "IMG_0002.JPG")))
+
+        Using answerer As New DialogAnswerer(Of FileExistsForm)(Sub(f) Click(f, "btnYesAll"))
+            Assert.Contains("2 files copied", Download(dest))
+            Assert.Equal(1, answerer.Count)
+        End Using
+        Assert.Equal(771, New FileInfo(Path.Combine(dest, "IMG_0001.JPG")).Length)
     End Sub
 
     <Fact>
@@ -187,6 +193,6 @@ Public Class JobTests
             AboutForm.Run()
         End Using
         Assert.StartsWith("Memory Card Download", message)
-        Assert.Contains("version 1.0, compiled", message)
+        Assert.Matches("version \d+\.\d+, compiled", message)
     End Sub
 End Class
