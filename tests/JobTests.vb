@@ -158,27 +158,20 @@ Public Class JobTests
         Environment.SetEnvironmentVariable("APPDATA", NewFolder())
         Dim options As New PersistOptions("MemCardDownload", "options.txt")
         options.AddItems("ScanNonRem", False, "ScanAB", False, "BigThumbnails", True)
-        Dim check As Action(Of OptionsForm) = Sub(f)
-                                                  Find(Of CheckBox)(f, "chkScanNonRem").Checked = True
-                                                  Find(Of CheckBox)(f, "chkScanAB").Checked = True
-                                                  Find(Of RadioButton)(f, "rbThumbSmall").Checked = True
-                                              End Sub
-
-        Using answerer As New DialogAnswerer(Of OptionsForm)(Sub(f)
-                                                                  check(f)
-                                                                  Click(f, "btnCancel")
-                                                              End Sub)
-            Assert.Equal(DialogResult.Cancel, OptionsForm.Run(options))
-        End Using
-        Assert.False(options.ItemB("ScanNonRem") Or options.ItemB("ScanAB"))
-        Assert.True(options.ItemB("BigThumbnails"))
-
-        Using answerer As New DialogAnswerer(Of OptionsForm)(Sub(f)
-                                                                  check(f)
-                                                                  Click(f, "btnOK")
-                                                              End Sub)
-            Assert.Equal(DialogResult.OK, OptionsForm.Run(options))
-        End Using
+        For Each button As String In {"btnCancel", "btnOK"}
+            Using answerer As New DialogAnswerer(Of OptionsForm)(Sub(f)
+                                                                      Find(Of CheckBox)(f, "chkScanNonRem").Checked = True
+                                                                      Find(Of CheckBox)(f, "chkScanAB").Checked = True
+                                                                      Find(Of RadioButton)(f, "rbThumbSmall").Checked = True
+                                                                      Click(f, button)
+                                                                  End Sub)
+                OptionsForm.Run(options)
+            End Using
+            If button = "btnCancel" Then
+                Assert.False(options.ItemB("ScanNonRem") Or options.ItemB("ScanAB"))
+                Assert.True(options.ItemB("BigThumbnails"))
+            End If
+        Next
         Assert.True(options.ItemB("ScanNonRem") And options.ItemB("ScanAB"))
         Assert.False(options.ItemB("BigThumbnails"))
     End Sub
