@@ -56,12 +56,12 @@ Public Class Folder
     Public ReadOnly Path As String
 
     Public Sub New(ByVal Path As String)
-        Me.Path = IO.Path.GetFullPath(Path)
+        Me.Path = Path
     End Sub
 
     Public ReadOnly Property Name() As String
         Get
-            Return IO.Path.GetFileName(Path.TrimEnd(IO.Path.DirectorySeparatorChar))
+            Return IO.Path.GetFileName(Path)
         End Get
     End Property
 
