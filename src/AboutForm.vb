@@ -11,6 +11,8 @@ Public Class AboutForm
     Public Shared Sub Run()
         Dim f As New AboutForm
         f.ShowDialog()
+        ' A form shown modally is not disposed when it closes.
+        f.Dispose()
         f = Nothing
     End Sub
 

@@ -22,6 +22,8 @@ Public Class FileExistsForm
         f.file = file
         f.folder = folder
         f.ShowDialog()
+        ' A form shown modally is not disposed when it closes.
+        f.Dispose()
 
         Return f.result
     End Function

@@ -102,7 +102,8 @@ Public Class MRU
 
 	Public Sub FillComboBox(ByRef cbo As ComboBox)
 		For i As Integer = 0 To Me.Count - 1
-			cbo.Items.Add(Me.Items(i))
+			' A blank slot holds Nothing, which the box refuses.
+			If Not IsNothing(Me.Items(i)) Then cbo.Items.Add(Me.Items(i))
 		Next
 		cbo.Text = Me.TopValue
 	End Sub

@@ -49,7 +49,9 @@ Public Class OptionsForm
         ' The form edits the caller's PersistOptions object itself, since it is a reference type.
         Dim optForm As New OptionsForm
         optForm.Options = Options
-        Return optForm.ShowDialog()
+        Run = optForm.ShowDialog()
+        ' A form shown modally is not disposed when it closes.
+        optForm.Dispose()
     End Function
 
 End Class

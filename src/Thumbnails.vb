@@ -60,6 +60,7 @@ Public Class Thumbnails
     End Sub
 
     Public Sub Cleanup()
+        If Not IsNothing(watcher) Then watcher.Dispose()
         watcher = Nothing
 
         If Not IsNothing(BatchProcess) Then
@@ -117,7 +118,9 @@ Public Class Thumbnails
             Dim img As Image
             Try
                 img = Image.FromFile(tioe.FullPath)
-                Images.Images.Add(img)
+                ' The list gets a copy, so the file is released at once.
+                Images.Images.Add(New Bitmap(img))
+                img.Dispose()
                 ' Index 0 holds file.png, and each loaded thumbnail is appended, so the newest
                 ' image is at Count - 1.
                 List.Items(li).ImageIndex = Images.Images.Count - 1
@@ -128,7 +131,7 @@ Public Class Thumbnails
 
         tioe = e
 
-        If e.Name = "done" Then watcher = Nothing
+        If e.Name = "done" Then watcher.Dispose() : watcher = Nothing
     End Sub
     ' Fix problem: Last file at the end does not generate event
 

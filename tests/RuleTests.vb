@@ -44,6 +44,12 @@ Public Class RuleTests
         recent.Record("d")
         Assert.Equal({"d", "c", "A"}, recent.Values)
         Assert.Equal("d", options("Recent00"))
+
+        ' An empty value leaves a blank slot at the front, which the box leaves out.
+        recent.Record("")
+        Dim cbo As New ComboBox
+        recent.FillComboBox(cbo)
+        Assert.Equal({"d", "c"}, cbo.Items.Cast(Of String))
     End Sub
 
     <Fact>
