@@ -113,11 +113,11 @@ Public Class Thumbnails
 
         ' A Created event can fire while the file is still being written, so each event loads the
         ' file named by the previous event instead.
-        If Not IsNothing(tioe) Then
-            Dim li As Integer = NameToIndex(tioe.Name.ToUpper)
+        If Not IsNothing(previousEvent) Then
+            Dim li As Integer = NameToIndex(previousEvent.Name.ToUpper)
             Dim img As Image
             Try
-                img = Image.FromFile(tioe.FullPath)
+                img = Image.FromFile(previousEvent.FullPath)
                 ' The list gets a copy, so the file is released at once.
                 Images.Images.Add(New Bitmap(img))
                 img.Dispose()
@@ -129,11 +129,11 @@ Public Class Thumbnails
             End Try
         End If
 
-        tioe = e
+        previousEvent = e
 
         If e.Name = "done" Then watcher.Dispose() : watcher = Nothing
     End Sub
     ' Fix problem: Last file at the end does not generate event
 
-    Private tioe As FileSystemEventArgs
+    Private previousEvent As FileSystemEventArgs
 End Class
