@@ -8,16 +8,14 @@ Public Class OptionsForm
     ''' <param name="sender">parameter required by .NET but unused here</param>
     ''' <param name="e">parameter required by .NET but unused here</param>
     Private Sub OptionsForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Const polarity_correct As Boolean = True
-
         ' ItemB throws for unknown keys, so ScanNonRem, ScanAB and BigThumbnails must be added
         ' before Run.
         Me.chkScanNonRem.Checked = Options.ItemB("ScanNonRem")
         Me.chkScanAB.Checked = Options.ItemB("ScanAB")
         Dim BigThumbnails As Boolean = Options.ItemB("BigThumbnails")
-        If BigThumbnails = polarity_correct Then
+        If BigThumbnails Then
             Me.rbThumbLarge.Checked = True
-        ElseIf BigThumbnails = (Not polarity_correct) Then
+        Else
             Me.rbThumbSmall.Checked = True
         End If
     End Sub
