@@ -22,22 +22,22 @@ Public Class PersistOptions
 	Public Sub LoadData()
 		If Not Me.datafile.Exists Then Return
 
-		Dim datafile As StreamReader = Me.datafile.OpenText()
-		Dim This_line As String, columns As String()
+		Dim infile As StreamReader = Me.datafile.OpenText()
+		Dim line As String, columns As String()
 		' Split at the first "=" only, so values may contain "=". For a repeated key the first
 		' line wins, because AddItem never overwrites.
 		Do
-			This_line = datafile.ReadLine()
-			If IsNothing(This_line) Then Exit Do
+			line = infile.ReadLine()
+			If IsNothing(line) Then Exit Do
 
 			' expect line to contain at most one equals sign
-			columns = This_line.Split(CType("=", Char()), 2)
+			columns = line.Split(CType("=", Char()), 2)
 
 			' test that line literally contains an equals sign,
 			' and entirely ignore lines that do not.
 			If columns.Length = 2 Then AddItem(columns(0), columns(1))
 		Loop
-		datafile.Close()
+		infile.Close()
 	End Sub
 
 	Public Sub SaveData()
