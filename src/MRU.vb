@@ -112,8 +112,7 @@ Public Class MRU
 		Dim resultstring As New Text.StringBuilder
 		For i As Integer = 0 To Me.Count - 1
 			If resultstring.Length <> 0 Then resultstring.Append(vbCrLf)
-			Dim replacement As String = String.Format("{0}: {1}", i, Me.Items(i))
-			resultstring.Append(replacement)
+			resultstring.Append(String.Format("{0}: {1}", i, Me.Items(i)))
 		Next i
 		Return resultstring.ToString
 	End Function
