@@ -18,7 +18,6 @@ Public Class WizardPages
     Private btnPrev As Button
     Private btnNext As Button
     Private Pages() As WizardPage
-    Private nextIndex As Integer
     Private mCurrentPage As Integer
 
     Private DefPrevCaption, DefNextCaption As String
