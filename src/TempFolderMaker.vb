@@ -29,9 +29,6 @@ Public Class TempFolderMaker
             fi.Delete()
         Next
 
-      ' Remove stale reference
-      fi = Nothing
-
         Return f
     End Function
 
@@ -53,9 +50,6 @@ Public Class TempFolderMaker
             Catch e
             End Try
         Next
-
-      ' Remove stale references
-      fi = Nothing
 
         ' Remove folder
         Try

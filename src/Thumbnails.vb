@@ -77,8 +77,6 @@ Public Class Thumbnails
             ' Image.FromFile keeps its file open until the image is disposed.
             i.Dispose()
         Next
-      ' Drop stale reference
-      i = Nothing
 
         Images.Images.Clear()
         Images = Nothing
